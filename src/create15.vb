@@ -237,9 +237,9 @@ Public Class create15
 
 
         Dim pathjpg As String
-        ' This is the folder of the chosen HTML file, including the trailing backslash. The tiles
+        ' This is the folder of the chosen HTML file, including the trailing separator. The tiles
         ' are saved there under the fixed names the page refers to.
-        pathjpg = Mid(flhtml, 1, InStrRev(flhtml, "\"))
+        pathjpg = Mid(flhtml, 1, InStrRev(flhtml, IO.Path.DirectorySeparatorChar))
         Dim bmpp As New System.Drawing.Bitmap(picbox.Image)
         Dim knrz As Bitmap
         Dim GrafT As Graphics
