@@ -6,35 +6,25 @@ Imports System.Reflection
 ''' </summary>
 Public Class GameFileTest
 
-    <Fact>
-    Public Sub PictureShapeWritesThePageAndItsTilesBesideIt()
-        Dim folder = MakeGame(square:=False)
+    <Theory>
+    <InlineData(False, 94)>
+    <InlineData(True, 125)>
+    Public Sub TheWorkerWritesThePageAndItsTilesBesideIt(square As Boolean, tileHeight As Integer)
+        Dim folder = MakeGame(square)
         Try
             Dim page = IO.File.ReadAllText(IO.Path.Combine(folder, "game.html"))
             Assert.Contains("BODY{background-color:rgb(10,20,30);}", page)
             For tile = 1 To 16
                 Using picture As New Bitmap(IO.Path.Combine(folder, "0" & tile & ".jpg"))
-                    Assert.Equal(New Size(125, 94), picture.Size)
+                    Assert.Equal(New Size(125, tileHeight), picture.Size)
+                    ' In picture shape each tile is one cell of the grid; 016.jpg is the white blank.
+                    If square AndAlso tile < 16 Then Continue For
                     Dim expected = If(tile = 16, Color.White, GridColour((tile - 1) Mod 4, (tile - 1) \ 4))
-                    For Each corner In {New Point(10, 10), New Point(114, 83)}
+                    For Each corner In {New Point(10, 10), New Point(114, tileHeight - 11)}
                         Dim seen = picture.GetPixel(corner.X, corner.Y)
                         Assert.True(Math.Abs(CInt(seen.R) - expected.R) < 30 AndAlso Math.Abs(CInt(seen.G) - expected.G) < 30 AndAlso Math.Abs(CInt(seen.B) - expected.B) < 30,
                                     "tile " & tile & " shows " & seen.ToString() & " at " & corner.ToString() & ", not " & expected.ToString())
                     Next
-                End Using
-            Next
-        Finally
-            IO.Directory.Delete(folder, True)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub SquareModeWritesSquareTiles()
-        Dim folder = MakeGame(square:=True)
-        Try
-            For tile = 1 To 16
-                Using picture As New Bitmap(IO.Path.Combine(folder, "0" & tile & ".jpg"))
-                    Assert.Equal(New Size(125, 125), picture.Size)
                 End Using
             Next
         Finally
