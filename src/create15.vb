@@ -19,8 +19,10 @@ Public Class create15
                 Dim hjre As String
                 hjre = opfileDLG.FileName
                 ' If the file cannot be read, the error is swallowed and the previous picture
-                ' stays.
+                ' stays. Otherwise the previous picture is disposed, which frees its file.
+                Dim previous As Image = picbox.Image
                 picbox.Image = System.Drawing.Bitmap.FromFile(hjre, True)
+                If previous IsNot Nothing Then previous.Dispose()
             Catch
 
             End Try
@@ -66,10 +68,11 @@ Public Class create15
 
         СоздатьФайлИгрыToolStripMenuItem.Enabled = False
         ВыбратьФайлИзображенияToolStripMenuItem.Enabled = False
-        ' The worker reads flhtml, kvadratornot, picbox.Image and colorDLG.Color, which are set
-        ' above. Both menu items are disabled first so a second run cannot start while one is
-        ' busy. They are enabled again in RunWorkerCompleted.
-        bgWorker.RunWorkerAsync()
+        ' The worker reads flhtml, kvadratornot and colorDLG.Color, which are set above, and
+        ' gets its own copy of picbox.Image, so the window can repaint while it works. Both menu
+        ' items are disabled first so a second run cannot start while one is busy. They are
+        ' enabled again in RunWorkerCompleted.
+        bgWorker.RunWorkerAsync(New System.Drawing.Bitmap(picbox.Image))
 
 
     End Sub
@@ -229,6 +232,7 @@ Public Class create15
             file.WriteLine("")
         Catch ex As Exception
             MsgBox("Ошибка записи в файл")
+            If file IsNot Nothing Then file.Close()
             Exit Sub
         End Try
 
@@ -240,7 +244,7 @@ Public Class create15
         ' This is the folder of the chosen HTML file, including the trailing separator. The tiles
         ' are saved there under the fixed names the page refers to.
         pathjpg = Mid(flhtml, 1, InStrRev(flhtml, IO.Path.DirectorySeparatorChar))
-        Dim bmpp As New System.Drawing.Bitmap(picbox.Image)
+        Dim bmpp As System.Drawing.Bitmap = e.Argument
         Dim knrz As Bitmap
         Dim GrafT As Graphics
         Dim dell As Integer
@@ -250,18 +254,18 @@ Public Class create15
 
 
         If kvadratornot = True Then
-            If picbox.Image.Width > picbox.Image.Height Then
+            If bmpp.Width > bmpp.Height Then
                 ' Square mode scales the shorter side to 500. For example, 800x600 gives wwww =
                 ' 667 and www = 500. dell = 150 source pixels, which is 125 output pixels, so each
                 ' tile is 125x125. On a wide picture only the left 600x600 square is used.
-                wwww = 500 * (picbox.Image.Width / picbox.Image.Height)
+                wwww = 500 * (bmpp.Width / bmpp.Height)
                 www = 500
-                dell = CInt(picbox.Image.Height / 4)
+                dell = CInt(bmpp.Height / 4)
                 delh = dell
             Else
                 wwww = 500
-                www = 500 / (picbox.Image.Width / picbox.Image.Height)
-                dell = CInt(picbox.Image.Width / 4)
+                www = 500 / (bmpp.Width / bmpp.Height)
+                dell = CInt(bmpp.Width / 4)
                 delh = dell
             End If
             ' 125 is one quarter of the 500-pixel scaled side.
@@ -271,10 +275,10 @@ Public Class create15
             ' = 200 and delh = 150. hhhh = 94, so each tile is 125x94.
             Dim hhhh As Integer
             wwww = 500
-            www = 500 / (picbox.Image.Width / picbox.Image.Height)
-            dell = CInt(picbox.Image.Width / 4)
-            delh = CInt(picbox.Image.Height / 4)
-            hhhh = 125 / (picbox.Image.Width / picbox.Image.Height)
+            www = 500 / (bmpp.Width / bmpp.Height)
+            dell = CInt(bmpp.Width / 4)
+            delh = CInt(bmpp.Height / 4)
+            hhhh = 125 / (bmpp.Width / bmpp.Height)
             knrz = New System.Drawing.Bitmap(125, hhhh)
         End If
 
@@ -357,6 +361,9 @@ Public Class create15
 
         ' The name is cleared so the next save starts with an empty name field.
         svflDLG.FileName = ""
+        If e.Error IsNot Nothing Then
+            MsgBox("Ошибка при создании пазлов игры пятнашки!", , "Картинки не созданы")
+        End If
         СоздатьФайлИгрыToolStripMenuItem.Enabled = True
         ВыбратьФайлИзображенияToolStripMenuItem.Enabled = True
     End Sub

@@ -50,11 +50,10 @@ Public Class GameFileTest
             Next
         End Using
         Using form As New _15.create15()
-            form.picbox.Image = picture
             form.kvadratornot = square
             form.colorDLG.Color = Color.FromArgb(10, 20, 30)
             GetType(_15.create15).GetField("flhtml", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, IO.Path.Combine(folder, "game.html"))
-            form.bgWorker.RunWorkerAsync()
+            form.bgWorker.RunWorkerAsync(picture)
             Dim waited = Stopwatch.StartNew()
             While form.bgWorker.IsBusy AndAlso waited.Elapsed.TotalSeconds < 60
                 Windows.Forms.Application.DoEvents()
