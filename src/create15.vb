@@ -245,103 +245,106 @@ Public Class create15
         ' are saved there under the fixed names the page refers to.
         pathjpg = Mid(flhtml, 1, InStrRev(flhtml, IO.Path.DirectorySeparatorChar))
         Dim bmpp As System.Drawing.Bitmap = e.Argument
-        Dim knrz As Bitmap
-        Dim GrafT As Graphics
-        Dim dell As Integer
-        Dim delh As Integer
-        Dim wwww As Integer
-        Dim www As Integer
+        Dim tile As Bitmap
+        Dim tileGraphics As Graphics
+        Dim sourceTileWidth As Integer
+        Dim sourceTileHeight As Integer
+        Dim scaledWidth As Integer
+        Dim scaledHeight As Integer
 
 
         If kvadratornot = True Then
             If bmpp.Width > bmpp.Height Then
-                ' Square mode scales the shorter side to 500. For example, 800x600 gives wwww =
-                ' 667 and www = 500. dell = 150 source pixels, which is 125 output pixels, so each
-                ' tile is 125x125. On a wide picture only the left 600x600 square is used.
-                wwww = 500 * (bmpp.Width / bmpp.Height)
-                www = 500
-                dell = CInt(bmpp.Height / 4)
-                delh = dell
+                ' Square mode scales the shorter side to 500. For example, 800x600 gives
+                ' scaledWidth = 667 and scaledHeight = 500. sourceTileWidth = 150 source pixels,
+                ' which is 125 output pixels, so each tile is 125x125. On a wide picture only the
+                ' left 600x600 square is used.
+                scaledWidth = 500 * (bmpp.Width / bmpp.Height)
+                scaledHeight = 500
+                sourceTileWidth = CInt(bmpp.Height / 4)
+                sourceTileHeight = sourceTileWidth
             Else
-                wwww = 500
-                www = 500 / (bmpp.Width / bmpp.Height)
-                dell = CInt(bmpp.Width / 4)
-                delh = dell
+                scaledWidth = 500
+                scaledHeight = 500 / (bmpp.Width / bmpp.Height)
+                sourceTileWidth = CInt(bmpp.Width / 4)
+                sourceTileHeight = sourceTileWidth
             End If
             ' 125 is one quarter of the 500-pixel scaled side.
-            knrz = New System.Drawing.Bitmap(125, 125)
+            tile = New System.Drawing.Bitmap(125, 125)
         Else
-            ' Free-shape mode scales the width to 500. For example, 800x600 gives www = 375, dell
-            ' = 200 and delh = 150. hhhh = 94, so each tile is 125x94.
-            Dim hhhh As Integer
-            wwww = 500
-            www = 500 / (bmpp.Width / bmpp.Height)
-            dell = CInt(bmpp.Width / 4)
-            delh = CInt(bmpp.Height / 4)
-            hhhh = 125 / (bmpp.Width / bmpp.Height)
-            knrz = New System.Drawing.Bitmap(125, hhhh)
+            ' Free-shape mode scales the width to 500. For example, 800x600 gives scaledHeight =
+            ' 375, sourceTileWidth = 200 and sourceTileHeight = 150. tileHeight = 94, so each tile
+            ' is 125x94.
+            Dim tileHeight As Integer
+            scaledWidth = 500
+            scaledHeight = 500 / (bmpp.Width / bmpp.Height)
+            sourceTileWidth = CInt(bmpp.Width / 4)
+            sourceTileHeight = CInt(bmpp.Height / 4)
+            tileHeight = 125 / (bmpp.Width / bmpp.Height)
+            tile = New System.Drawing.Bitmap(125, tileHeight)
         End If
 
 
-        GrafT = Graphics.FromImage(knrz)
+        tileGraphics = Graphics.FromImage(tile)
 
         Try
-            GrafT.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
-            ' Each call draws the whole picture scaled to wwww by www, with the source shifted by
-            ' a tile offset. Only the top-left corner fits on knrz, so that corner becomes the
-            ' tile. The offsets must stay in source pixels (dell, delh), not output pixels.
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(0, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "01.jpg", ImageFormat.Jpeg)
+            tileGraphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+            ' Each call draws the whole picture scaled to scaledWidth by scaledHeight, with the
+            ' source shifted by a tile offset. Only the top-left corner fits on the tile bitmap, so
+            ' that corner becomes the tile. The offsets must stay in source pixels
+            ' (sourceTileWidth, sourceTileHeight), not output pixels.
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(0, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "01.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "02.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "02.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 2, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "03.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 2, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "03.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 3, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "04.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 3, 0, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "04.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(0, delh, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "05.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(0, sourceTileHeight, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "05.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell, delh, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "06.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth, sourceTileHeight, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "06.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 2, delh, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "07.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 2, sourceTileHeight, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "07.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 3, delh, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "08.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 3, sourceTileHeight, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "08.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(0, delh * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "09.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(0, sourceTileHeight * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "09.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell, delh * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "010.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth, sourceTileHeight * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "010.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 2, delh * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "011.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 2, sourceTileHeight * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "011.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 3, delh * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "012.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 3, sourceTileHeight * 2, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "012.jpg", ImageFormat.Jpeg)
 
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(0, delh * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "013.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(0, sourceTileHeight * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "013.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell, delh * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "014.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth, sourceTileHeight * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "014.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 2, delh * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
-            knrz.Save(pathjpg & "015.jpg", ImageFormat.Jpeg)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 2, sourceTileHeight * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tile.Save(pathjpg & "015.jpg", ImageFormat.Jpeg)
 
-            GrafT.DrawImage(bmpp, New Rectangle(0, 0, wwww, www), New Rectangle(dell * 3, delh * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
+            tileGraphics.DrawImage(bmpp, New Rectangle(0, 0, scaledWidth, scaledHeight), New Rectangle(sourceTileWidth * 3, sourceTileHeight * 3, bmpp.Width, bmpp.Height), GraphicsUnit.Pixel)
             ' The sixteenth tile is cleared to white after drawing, so 016.jpg is the blank
             ' square. The script starts with the letter "y" (the blank) in the last cell, and that
             ' cell shows 016.jpg.
-            GrafT.Clear(Color.White)
-            knrz.Save(pathjpg & "016.jpg", ImageFormat.Jpeg)
+            tileGraphics.Clear(Color.White)
+            tile.Save(pathjpg & "016.jpg", ImageFormat.Jpeg)
         Catch ex As Exception
             ' If a tile save fails, the remaining tiles are not written.
             MsgBox("Ошибка при создании пазлов игры пятнашки!", , "Картинки не созданы")
@@ -349,9 +352,9 @@ Public Class create15
 
         End Try
         file.Dispose()
-        GrafT.Dispose()
+        tileGraphics.Dispose()
         bmpp.Dispose()
-        knrz.Dispose()
+        tile.Dispose()
 
         GC.Collect()
         GC.WaitForPendingFinalizers()
