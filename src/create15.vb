@@ -1,6 +1,4 @@
 Imports System.Drawing.Imaging
-Imports System.Runtime.Serialization.Formatters.Binary
-Imports System.Runtime.CompilerServices
 Imports System.IO
 
 
@@ -16,12 +14,10 @@ Public Class create15
         opfileDLG.FileName = ""
         If opfileDLG.ShowDialog = DialogResult.OK Then
             Try
-                Dim hjre As String
-                hjre = opfileDLG.FileName
                 ' If the file cannot be read, the error is swallowed and the previous picture
                 ' stays. Otherwise the previous picture is disposed, which frees its file.
                 Dim previous As Image = picbox.Image
-                picbox.Image = System.Drawing.Bitmap.FromFile(hjre, True)
+                picbox.Image = System.Drawing.Bitmap.FromFile(opfileDLG.FileName, True)
                 If previous IsNot Nothing Then previous.Dispose()
             Catch
 
@@ -31,7 +27,7 @@ Public Class create15
 
     Private Sub СоздатьФайлИгрыToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СоздатьФайлИгрыToolStripMenuItem.Click
 
-        If picbox.Image Is Nothing = True Then
+        If picbox.Image Is Nothing Then
             Exit Sub
         End If
 
@@ -96,8 +92,7 @@ Public Class create15
 
         Dim file As StreamWriter
         Try
-            ' 65001 is the UTF-8 code page, which the Cyrillic text in the page needs.
-            file = New StreamWriter(flhtml, False, System.Text.Encoding.GetEncoding(65001))
+            file = New StreamWriter(flhtml, False, System.Text.Encoding.UTF8)
 
             file.WriteLine("<!DOCTYPE HTML PUBLIC ""-//W3C//DTD HTML 4.01 Transitional//EN""")
             file.WriteLine("""http://www.w3.org/TR/html4/loose.dtd"">")
@@ -348,8 +343,6 @@ Public Class create15
         Catch ex As Exception
             ' If a tile save fails, the remaining tiles are not written.
             MsgBox("Ошибка при создании пазлов игры пятнашки!", , "Картинки не созданы")
-        Finally
-
         End Try
         file.Dispose()
         tileGraphics.Dispose()
